@@ -31,7 +31,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
                 document.DocumentName = DocumentName
                 If PrinterSettings IsNot Nothing Then document.PrinterSettings = PrinterSettings
                 document.PrintController = New StandardPrintController()
-                AddHandler document.PrintPage, Sub(sender, e) e.Graphics.DrawImage(picture, e.MarginBounds.Location)
+                AddHandler document.PrintPage, Sub(sender, e) e.Graphics.DrawImage(picture, Point.Empty)
                 document.Print()
             End Using
         End Sub
