@@ -21,15 +21,15 @@ Public Class PromptPrintCloseTests
     <Fact>
     Public Sub PrintPutsTheWholeFormOnTheDefaultPrinter()
         Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim started = DateTime.Now
+        Dim written = Function() If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf"), {}).ToDictionary(Function(file) file, AddressOf File.GetLastWriteTimeUtc)
+        Dim before = written()
         WithForm(Sub(form)
                      form.Button1.PerformClick()
                      form.Button2.PerformClick()
                      ' The PDF printer stands in for the printer: the page holds the form as one picture of its size.
                      Dim printed As String = ""
                      For wait = 1 To 300
-                         Dim added = If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf").Where(Function(file) System.IO.File.GetLastWriteTime(file) >= started), {})
-                         printed = String.Concat(added.Select(AddressOf File.ReadAllText))
+                         printed = String.Concat(written().Except(before).Select(Function(pdf) File.ReadAllText(pdf.Key)))
                          If printed.Contains("%%EOF") Then Exit For
                          Threading.Thread.Sleep(100)
                      Next
