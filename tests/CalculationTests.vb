@@ -8,6 +8,16 @@ Public Class CalculationTests
         form.TextBox8.Text = target
     End Sub
 
+    ''' <summary>TerraGreen-3.50, RTF, 1/2-Oz. stripline at 20 GHz, 40 ohms, gap 30.</summary>
+    Private Shared Sub SetStripline(ByVal form As Form1)
+        SetInputs(form, "TerraGreen-3.50", "RTF", "1/2-Oz.", "Stripline", "20", "40")
+        form.TextBox19.Text = "30"
+    End Sub
+
+    Private Shared Sub AssertStriplineFigures(ByVal form As Form1)
+        Assert.Equal({"22.802", "40.000", "9.924", "6.831", "6.338", "23.093"}, Shown(form.TextBox6, form.TextBox17, form.TextBox10, form.TextBox11, form.TextBox20, form.TextBox12))
+    End Sub
+
     Private Shared Function Shown(ByVal ParamArray boxes As TextBox()) As String()
         Return boxes.Select(Function(box) box.Text).ToArray()
     End Function
@@ -37,10 +47,9 @@ Public Class CalculationTests
     <Fact>
     Public Sub CalculateSolvesAStriplineAndShowsItsFields()
         WithForm(Sub(form)
-                     SetInputs(form, "TerraGreen-3.50", "RTF", "1/2-Oz.", "Stripline", "20", "40")
-                     form.TextBox19.Text = "30"
+                     SetStripline(form)
                      form.Button1.PerformClick()
-                     Assert.Equal({"22.802", "40.000", "9.924", "6.831", "6.338", "23.093"}, Shown(form.TextBox6, form.TextBox17, form.TextBox10, form.TextBox11, form.TextBox20, form.TextBox12))
+                     AssertStriplineFigures(form)
                      Assert.True(form.TextBox19.Visible And form.Label24.Visible)
                      Assert.False(form.TextBox13.Visible Or form.TextBox16.Visible Or form.ComboBox3.Visible Or form.Label19.Visible)
                  End Sub)
@@ -63,10 +72,9 @@ Public Class CalculationTests
     <Fact>
     Public Sub PointerMoveOverTheFormRecalculatesAsCalculateDoes()
         WithForm(Sub(form)
-                     SetInputs(form, "TerraGreen-3.50", "RTF", "1/2-Oz.", "Stripline", "20", "40")
-                     form.TextBox19.Text = "30"
+                     SetStripline(form)
                      Raise(form, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
-                     Assert.Equal({"22.802", "40.000", "9.924", "6.831", "6.338", "23.093"}, Shown(form.TextBox6, form.TextBox17, form.TextBox10, form.TextBox11, form.TextBox20, form.TextBox12))
+                     AssertStriplineFigures(form)
                  End Sub)
     End Sub
 End Class
