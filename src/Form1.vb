@@ -108,7 +108,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.05 'strip es 3.05
             Er_Micro = 3.17 'MS es 3.17
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.20") Then
@@ -118,7 +118,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.50") Then
@@ -168,7 +168,7 @@ Public Class Form1
             PD_Micro = 115.0
             Er_Strip = 3.24
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.20") Then
@@ -178,7 +178,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.45
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.50") Then
@@ -188,7 +188,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.8
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.38") Then
@@ -646,7 +646,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.05 'strip es 3.05
             Er_Micro = 3.17 'MS es 3.17
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.20") Then
@@ -656,7 +656,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.50") Then
@@ -706,7 +706,7 @@ Public Class Form1
             PD_Micro = 115.0
             Er_Strip = 3.24
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.20") Then
@@ -716,7 +716,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.45
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.50") Then
@@ -726,7 +726,7 @@ Public Class Form1
             PD_Micro = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.8
-            Z = Math.Sqrt(Er_Strip * Er_Strip)
+            Z = Math.Sqrt(Er_Strip * Er_Micro)
             Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.38") Then

@@ -45,6 +45,18 @@ Public Class CalculationTests
     End Sub
 
     <Fact>
+    Public Sub CalculateAndPointerMoveTakeTheOutOfPlaneConstantIntoTheEquivalentDk()
+        WithForm(Sub(form)
+                     SetInputs(form, "Astra MT-300", "VLP-2", "1-Oz.", "Microstrip", "3", "50")
+                     form.Button1.PerformClick()
+                     Assert.Equal({"3.108", "46.085"}, Shown(form.TextBox22, form.TextBox6))
+                     form.ComboBox1.Text = "TerraGreen-3.20"
+                     Raise(form, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+                     Assert.Equal({"3.321", "42.751"}, Shown(form.TextBox22, form.TextBox6))
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CalculateSolvesAStriplineAndShowsItsFields()
         WithForm(Sub(form)
                      SetStripline(form)
