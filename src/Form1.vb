@@ -987,11 +987,8 @@ Public Class Form1
     ''' 50, and non-numeric text throws on the comparison.
     ''' </summary>
     Private Sub TextBox8_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox8.MouseClick
-        Dim icount As Integer
         'Ensure proper input for target impedance
         Do
-            icount = 0
-            icount = icount + 1
             TextBox8.Text = InputBox("New Target impedance between 20-110", "Data Input", TextBox8.Text)
             If (TextBox8.Text = "") Then
                 TextBox8.Text = 50
@@ -1004,11 +1001,8 @@ Public Class Form1
     ''' answers become 3, so 0.1 itself is asked again.
     ''' </summary>
     Private Sub TextBox9_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox9.MouseClick
-        Dim icount As Integer
         'Ensure proper input for frequency
         Do
-            icount = 0
-            icount = icount + 1
             TextBox9.Text = InputBox("New frequency between 0.1-82GHz", "Data Input", TextBox9.Text)
             If (TextBox9.Text = "") Then
                 TextBox9.Text = 3.0#
@@ -1023,11 +1017,8 @@ Public Class Form1
     ''' becomes 100.
     ''' </summary>
     Private Sub TextBox13_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox13.MouseClick
-        Dim icount As Integer
         'Ensure proper input for operating temperature
         Do
-            icount = 0
-            icount = icount + 1
             TextBox13.Text = InputBox("Desired operating temp should be >50 and < UL RTI", "Data Input", TextBox13.Text)
             If (TextBox13.Text = "") Then
                 TextBox13.Text = 100.0#
@@ -1039,11 +1030,8 @@ Public Class Form1
     ''' Prompts until the value lies strictly between -25 and 45. An empty answer becomes 25.
     ''' </summary>
     Private Sub TextBox14_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox14.MouseClick
-        Dim icount As Integer
         'Ensure proper input for ambient temperature
         Do
-            icount = 0
-            icount = icount + 1
             TextBox14.Text = InputBox("Ambient temp", "Data Input", TextBox14.Text)
             If (TextBox14.Text = "") Then
                 TextBox14.Text = 25.0#
@@ -1055,11 +1043,8 @@ Public Class Form1
     ''' Requires a gap above 5 with no upper bound. An empty answer becomes 15.
     ''' </summary>
     Private Sub TextBox19_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox19.MouseClick
-        Dim icount As Integer
         'Ensure proper input for stripline gap h
         Do
-            icount = 0
-            icount = icount + 1
             TextBox19.Text = InputBox("Input Height B", "Data Input", TextBox19.Text)
             If (TextBox19.Text = "") Then
                 TextBox19.Text = 15
