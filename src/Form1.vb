@@ -270,14 +270,14 @@ Public Class Form1
         ls = la * 11 / (Math.PI / 2) * Math.Log(10.0#)
 
         ' Z and De are pulled down by the same fixed amount, then pushed back up by ls/11/ln10 per
-        ' natural-log step of 159.15494309189535/ys. Both therefore fall slowly as ys rises.
+        ' natural-log step of 1000/(2π)/ys. Both therefore fall slowly as ys rises.
         ' Example with De = 3.38 and ys = 3: De0 ≈ 3.3536, De ≈ 3.3536 + 0.006025*ln(53.05) ≈
         ' 3.3775, and TDelta ≈ 0.009464/3.3775 ≈ 0.002802. ys must be above zero for the
         ' logarithm; the TextBox9 prompt enforces that.
-        Zeq0 = Z - ls * Math.Log(79.57747154594767) / 11 / Math.Log(10.0#)
-        De0 = De - ls * Math.Log(79.57747154594767) / 11 / Math.Log(10.0#)
-        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(159.15494309189535 / ys)
-        Z = Zeq0 + ls / 11 / Math.Log(10.0#) * Math.Log(159.15494309189535 / ys)
+        Zeq0 = Z - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
+        De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
+        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
+        Z = Zeq0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
         TDelta = la / De
 
         TextBox1.Text = FormatNumber(De, 4)
@@ -325,8 +325,8 @@ Public Class Form1
                     ' anisotropic equivalent Z standing in for the substrate permittivity. erp and
                     ' xx are the same expression taken with h and with Hr.
                     erh = (Z + 1) / 2 + (Z - 1) / 2 * (((1 + 12 * h / d) ^ (-1 / 2)) + 0.02 * (Z - 1) * ((1 - d / h) ^ 2))
-                    erp = 5.563132270976805E-11 / (Math.Log(8 * h / d + d / 4 / h))
-                    xx = 5.563132270976805E-11 / (Math.Log(8 * Hr / d + d / 4 / Hr))
+                    erp = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * h / d + d / 4 / h))
+                    xx = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * Hr / d + d / 4 / Hr))
                 ElseIf (d / Hr > 1) Then
                     erh = (Z + 1) / 2 + (Z - 1) / 2 * ((1 + 12 * h / d) ^ (-1 / 2))
                     erp = ((8.854 * 10 ^ -12) * ((d / h) + 1.393 + 0.667 * Math.Log((d / h) + 1.444)))
@@ -799,10 +799,10 @@ Public Class Form1
         ' Must come before De is overwritten; see the same step in Button1_Click.
         ls = la * 11 / (Math.PI / 2) * Math.Log(10.0#)
 
-        Zeq0 = Z - ls * Math.Log(79.57747154594767) / 11 / Math.Log(10.0#)
-        De0 = De - ls * Math.Log(79.57747154594767) / 11 / Math.Log(10.0#)
-        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(159.15494309189535 / ys)
-        Z = Zeq0 + ls / 11 / Math.Log(10.0#) * Math.Log(159.15494309189535 / ys)
+        Zeq0 = Z - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
+        De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
+        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
+        Z = Zeq0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
         TDelta = la / De
 
         TextBox1.Text = FormatNumber(De, 4)
@@ -842,8 +842,8 @@ Public Class Form1
             For nr = 1 To 5000
                 If d / Hr < 1 Then
                     erh = (Z + 1) / 2 + (Z - 1) / 2 * (((1 + 12 * h / d) ^ (-1 / 2)) + 0.02 * (Z - 1) * ((1 - d / h) ^ 2))
-                    erp = 5.563132270976805E-11 / (Math.Log(8 * h / d + d / 4 / h))
-                    xx = 5.563132270976805E-11 / (Math.Log(8 * Hr / d + d / 4 / Hr))
+                    erp = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * h / d + d / 4 / h))
+                    xx = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * Hr / d + d / 4 / Hr))
                 ElseIf (d / Hr > 1) Then
                     erh = (Z + 1) / 2 + (Z - 1) / 2 * ((1 + 12 * h / d) ^ (-1 / 2))
                     erp = ((8.854 * 10 ^ -12) * ((d / h) + 1.393 + 0.667 * Math.Log((d / h) + 1.444)))
