@@ -8,11 +8,11 @@ Public Class Form1
     ''' permittivity and heating results for the chosen line type.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim ys, Loss_Total, la, ls, De, TDelta, Z, Zeq0, De0, p3, Z_Micro, Er_Micro, Er_Strip, _
-        a, Max_Temp, Ambient_Temp, PD_Micro, b, dz, _
-        W, Zz, x, xx, h, hx, d, DCr As Double
+        Dim ys, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
+        a, Max_Temp, Ambient_Temp, UL_Index, b, dz, _
+        W, Zz, x, xx, h, hx, d, Thermal_Cond As Double
         Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Pw, erh, erp, Z0, _
-        xi, xc, xz, xr, xq, Hr, Thick, Rsig_diff As Double
+        xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
         Dim nr As Integer
         ' Visibility is set here and again below. This first pass also forces an unrecognised line
         ' type to Microstrip, because every later branch tests ComboBox5.Text again.
@@ -73,164 +73,164 @@ Public Class Form1
         End If
 
         If (ComboBox4.Text = "VLP-2") Then
-            Rsig_diff = 0.4
+            Roughness = 0.4
         ElseIf (ComboBox4.Text = "HTE") Then
-            Rsig_diff = 2.5
+            Roughness = 2.5
         ElseIf (ComboBox4.Text = "RA") Then
-            Rsig_diff = 0.5
+            Roughness = 0.5
         ElseIf (ComboBox4.Text = "VLP") Then
-            Rsig_diff = 1.5
+            Roughness = 1.5
         ElseIf (ComboBox4.Text = "RTF") Then
-            Rsig_diff = 1.4
+            Roughness = 1.4
         ElseIf (ComboBox4.Text = "") Then
             ComboBox4.Text = "VLP-2"
-            Rsig_diff = 0.4
+            Roughness = 0.4
         End If
 
         ' Per-laminate table. De and TDelta are the base dielectric constant and dissipation
-        ' factor, DCr feeds the heat estimate, and PD_Micro is shown as the thermal rating.
-        ' Er_Strip and Er_Micro give the anisotropic equivalent Z and the ratio Z_Micro used to
+        ' factor, Thermal_Cond feeds the heat estimate, and UL_Index is shown as the thermal rating.
+        ' Er_Strip and Er_Micro give the anisotropic Er_Equiv and the ratio Er_Ratio used to
         ' scale the height.
         If (ComboBox1.Text = "I-Tera MT-3.38") Then
             De = 3.38
             TDelta = 0.0028
-            DCr = 0.61
-            PD_Micro = 130.0
+            Thermal_Cond = 0.61
+            UL_Index = 130.0
             Er_Strip = 3.38 'strip es 3.38
             Er_Micro = 3.65 'MS es 3.65
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "Astra MT-300") Then
             De = 3.05
             TDelta = 0.0017
-            DCr = 0.45
-            PD_Micro = 130.0
+            Thermal_Cond = 0.45
+            UL_Index = 130.0
             Er_Strip = 3.05 'strip es 3.05
             Er_Micro = 3.17 'MS es 3.17
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.20") Then
             De = 3.2
             TDelta = 0.0025
-            DCr = 0.58
-            PD_Micro = 130.0
+            Thermal_Cond = 0.58
+            UL_Index = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            DCr = 0.62
-            PD_Micro = 130.0
+            Thermal_Cond = 0.62
+            UL_Index = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.89
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.68") Then
             De = 3.68
             TDelta = 0.0032
-            DCr = 0.64
-            PD_Micro = 130.0
+            Thermal_Cond = 0.64
+            UL_Index = 130.0
             Er_Strip = 3.68
             Er_Micro = 3.95
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.38") Then
             De = 3.38
             TDelta = 0.0032
-            DCr = 0.34
-            PD_Micro = 115.0
+            Thermal_Cond = 0.34
+            UL_Index = 115.0
             Er_Strip = 3.38
             Er_Micro = 3.75
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.45") Then
             De = 3.45
             TDelta = 0.0038
-            DCr = 0.36
-            PD_Micro = 115.0
+            Thermal_Cond = 0.36
+            UL_Index = 115.0
             Er_Strip = 3.45
             Er_Micro = 3.8
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.20") Then
             De = 3.2
             TDelta = 0.0028
-            DCr = 0.31
-            PD_Micro = 115.0
+            Thermal_Cond = 0.31
+            UL_Index = 115.0
             Er_Strip = 3.24
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.20") Then
             De = 3.2
             TDelta = 0.0024
-            DCr = 0.54
-            PD_Micro = 130.0
+            Thermal_Cond = 0.54
+            UL_Index = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.45
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            DCr = 0.57
-            PD_Micro = 130.0
+            Thermal_Cond = 0.57
+            UL_Index = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.8
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.38") Then
             De = 3.38
             TDelta = 0.0025
-            DCr = 0.55
-            PD_Micro = 130.0
+            Thermal_Cond = 0.55
+            UL_Index = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.6
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-300HP") Then
             De = 3.0
             TDelta = 0.0017
-            DCr = 0.3
-            PD_Micro = 115.0
+            Thermal_Cond = 0.3
+            UL_Index = 115.0
             Er_Strip = 2.97
             Er_Micro = 3.18
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-280HP") Then
             De = 2.8
             TDelta = 0.0017
-            DCr = 0.28
-            PD_Micro = 115.0
+            Thermal_Cond = 0.28
+            UL_Index = 115.0
             Er_Strip = 2.96
             Er_Micro = 2.87
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "") Then
             ComboBox1.Text = "I-Tera MT-3.38"
             De = 3.38
             TDelta = 0.0028
-            DCr = 0.61
-            PD_Micro = 130.0
+            Thermal_Cond = 0.61
+            UL_Index = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.65
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
         End If
 
         ' Copper thickness in mils, as labelled on TextBox5.
@@ -269,21 +269,21 @@ Public Class Form1
         ' 0.009464*11/(π/2)*ln10 ≈ 0.1526.
         ls = la * 11 / (Math.PI / 2) * Math.Log(10.0#)
 
-        ' Z and De are pulled down by the same fixed amount, then pushed back up by ls/11/ln10 per
+        ' Er_Equiv and De are pulled down by the same fixed amount, then pushed back up by ls/11/ln10 per
         ' natural-log step of 1000/(2π)/ys. Both therefore fall slowly as ys rises.
         ' Example with De = 3.38 and ys = 3: De0 ≈ 3.3536, De ≈ 3.3536 + 0.006025*ln(53.05) ≈
         ' 3.3775, and TDelta ≈ 0.009464/3.3775 ≈ 0.002802. ys must be above zero for the
         ' logarithm; the TextBox9 prompt enforces that.
-        Zeq0 = Z - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
+        Er_Equiv0 = Er_Equiv - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
-        Z = Zeq0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
+        Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
         TDelta = la / De
 
         TextBox1.Text = FormatNumber(De, 4)
         TextBox2.Text = FormatNumber(TDelta, 5)
-        TextBox3.Text = Rsig_diff
-        TextBox4.Text = DCr
+        TextBox3.Text = Roughness
+        TextBox4.Text = Thermal_Cond
 
         Pw = TextBox8.Text
 
@@ -303,16 +303,16 @@ Public Class Form1
             TextBox14.Visible = True
             ComboBox3.Visible = True
             ' h is Hr scaled by the square root of the in-plane to out-of-plane permittivity
-            ' ratio. The starting width is 2h. Example: Z_Micro = 3.65/3.38 ≈ 1.080 with Hr = 20
+            ' ratio. The starting width is 2h. Example: Er_Ratio = 3.65/3.38 ≈ 1.080 with Hr = 20
             ' gives h ≈ 19.25 and d ≈ 38.5.
-            h = Math.Sqrt(1 / Z_Micro) * Hr
+            h = Math.Sqrt(1 / Er_Ratio) * Hr
             d = 2 * h
             TextBox21.Visible = False
             Label26.Visible = False
             Label27.Visible = True
-            TextBox21.Text = FormatNumber(Z_Micro, 3)
+            TextBox21.Text = FormatNumber(Er_Ratio, 3)
             TextBox22.Visible = True
-            TextBox22.Text = FormatNumber(Z, 3)
+            TextBox22.Text = FormatNumber(Er_Equiv, 3)
 
             TextBox6.Text = FormatNumber(d, 3)
             ' Fixed-point search for the width d. Each pass rebuilds erh and Z0 from d and moves d
@@ -322,20 +322,20 @@ Public Class Form1
             For nr = 1 To 5000
                 If d / Hr < 1 Then
                     ' Effective permittivity of the usual quasi-static microstrip form, with the
-                    ' anisotropic equivalent Z standing in for the substrate permittivity. erp and
+                    ' anisotropic Er_Equiv standing in for the substrate permittivity. erp and
                     ' xx are the same expression taken with h and with Hr.
-                    erh = (Z + 1) / 2 + (Z - 1) / 2 * (((1 + 12 * h / d) ^ (-1 / 2)) + 0.02 * (Z - 1) * ((1 - d / h) ^ 2))
+                    erh = (Er_Equiv + 1) / 2 + (Er_Equiv - 1) / 2 * (((1 + 12 * h / d) ^ (-1 / 2)) + 0.02 * (Er_Equiv - 1) * ((1 - d / h) ^ 2))
                     erp = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * h / d + d / 4 / h))
                     xx = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * Hr / d + d / 4 / Hr))
                 ElseIf (d / Hr > 1) Then
-                    erh = (Z + 1) / 2 + (Z - 1) / 2 * ((1 + 12 * h / d) ^ (-1 / 2))
+                    erh = (Er_Equiv + 1) / 2 + (Er_Equiv - 1) / 2 * ((1 + 12 * h / d) ^ (-1 / 2))
                     erp = ((8.854 * 10 ^ -12) * ((d / h) + 1.393 + 0.667 * Math.Log((d / h) + 1.444)))
                     xx = ((8.854 * 10 ^ -12) * ((d / Hr) + 1.393 + 0.667 * Math.Log((d / Hr) + 1.444)))
                 End If
 
                 ' Thicker copper lowers erh, in proportion to Thick/h.
-                erh = erh - (Z - 1) / 4.6 / (d / h) ^ (1 / 2) * (Thick / h)
-                ' Scales erh by the ratio of the width term at h to the one at Hr. When Z_Micro is
+                erh = erh - (Er_Equiv - 1) / 4.6 / (d / h) ^ (1 / 2) * (Thick / h)
+                ' Scales erh by the ratio of the width term at h to the one at Hr. When Er_Ratio is
                 ' 1, h equals Hr and the ratio is 1.
                 erh = erh * erp / xx
 
@@ -358,15 +358,15 @@ Public Class Form1
                 End If
 
                 ' Frequency dispersion: xq grows with ys and Hr, and erh is moved from its static
-                ' value toward Z. At xq = 0, erh is left unchanged. ys*Hr*0.00254 is the frequency
+                ' value toward Er_Equiv. At xq = 0, erh is left unchanged. ys*Hr*0.00254 is the frequency
                 ' in GHz times the height converted from mils to cm.
-                xi = 1.0# + 2.751 * (1.0# - Math.Exp(-((Z / 15.916) ^ 8.0#)))
+                xi = 1.0# + 2.751 * (1.0# - Math.Exp(-((Er_Equiv / 15.916) ^ 8.0#)))
                 xc = 0.0363 * Math.Exp(-4.6 * d / Hr / 0.001 / 2.54) * (1.0# - Math.Exp(-((ys * Hr * 0.001 * 2.54 / 3.87) ^ 4.97)))
-                xz = 0.33622 * (1.0# - Math.Exp(-0.03442 * Z))
+                xz = 0.33622 * (1.0# - Math.Exp(-0.03442 * Er_Equiv))
                 xr = 0.27488 + (0.6315 + (0.525 / ((1.0# + (0.157 * ys * Hr * 0.00254)) ^ 20.0#))) * d / Hr - 0.065683 * Math.Exp(-8.7513 * d / Hr)
                 xq = (xr * xz) * ((0.1844 + (xc * xi)) * 10.0# * ys * Hr * 0.00254) ^ 1.5763
                 'Lets try the comp equations
-                erh = Z - ((Z - erh) / (1 + xq))
+                erh = Er_Equiv - ((Er_Equiv - erh) / (1 + xq))
                 TextBox7.Text = FormatNumber(erh, 4)
                 Z0 = W / (erh ^ 0.5)
                 'and now the error
@@ -442,7 +442,7 @@ Public Class Form1
 
             ' Free-space wavelength in metres at ys GHz: about 0.0999 at 3 GHz.
             x = 299792458 / ys / 1000000000     '  c/(F*10^9)   In GHz
-            a = 27.3 * Z * (erh - 1) * TDelta / Math.Sqrt(erh) / (Z - 1) / x
+            a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
             TextBox10.Text = FormatNumber(a, 3)
             ' Conductor loss, using the thickness-widened width dz and the solved Z0.
             b = 0.072 * Math.Sqrt(ys) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
@@ -450,8 +450,8 @@ Public Class Form1
             Zz = 2.5 * (1 / ys) ^ 0.5
             ' Roughness factor, between 1 and 2, so the roughness loss p3 is a fraction of b, at
             ' most b itself. Example with ys = 3 and VLP-2: Zz ≈ 1.443, factor ≈ 1.068, so p3 ≈
-            ' 0.068*b. A foil name not in the list leaves Rsig_diff at 0, and p3 is then 0.
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Zz) ^ 2)
+            ' 0.068*b. A foil name not in the list leaves Roughness at 0, and p3 is then 0.
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
             p3 = (p3 - 1) * b
             TextBox20.Text = FormatNumber(p3, 3)
 
@@ -461,13 +461,13 @@ Public Class Form1
             ' Es_avg lies between d and dz. It tends to dz when ys is well below Es and to d when
             ' ys is well above it.
             Es_avg = d + (dz - d) / (1 + ((ys / Es) ^ 2))
-            ' DCr divides the heat terms, so every laminate entry needs a nonzero DCr.
-            Temp_Rise = 0.2303 / DCr * Hr * ((b + p3) / dz + a / Es_avg / 2)
+            ' Thermal_Cond divides the heat terms, so every laminate entry needs a nonzero Thermal_Cond.
+            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((b + p3) / dz + a / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox15.Text = FormatNumber(Temp_Rise, 4)
             ' Allowed power is the temperature headroom divided by the rise per watt.
             TextBox16.Text = FormatNumber((Max_Temp - Ambient_Temp) / Temp_Rise, 1)
-            TextBox18.Text = FormatNumber(PD_Micro, 2)
+            TextBox18.Text = FormatNumber(UL_Index, 2)
         ElseIf (ComboBox5.Text = "Stripline") Then
             PictureBox2.Visible = False
             PictureBox3.Visible = True
@@ -485,7 +485,7 @@ Public Class Form1
             Zz = 2.5 * (1 / ys) ^ 0.5
             ' The roughness factor here is taken before b is scaled. The multiplication two lines
             ' down then uses the scaled b, so p3 is in the same units as the b that is shown.
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Zz) ^ 2)
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
             b = b * 100 / 2.54
             p3 = (p3 - 1) * b
             TextBox20.Text = FormatNumber(p3, 3)
@@ -493,7 +493,7 @@ Public Class Form1
             TextBox11.Text = FormatNumber(b, 3)
             Loss_Total = b + x + p3
             TextBox12.Text = FormatNumber(Loss_Total, 3)
-            TextBox18.Text = FormatNumber(PD_Micro, 2)
+            TextBox18.Text = FormatNumber(UL_Index, 2)
         End If
     End Sub
 
@@ -553,11 +553,11 @@ Public Class Form1
     ''' kept in step. The stripline thickness message can therefore appear during mouse movement.
     ''' </summary>
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
-        Dim ys, Loss_Total, la, ls, De, TDelta, Z, Zeq0, De0, p3, Z_Micro, Er_Micro, Er_Strip, _
-        a, Max_Temp, Ambient_Temp, PD_Micro, b, dz, _
-        W, Zz, x, xx, h, hx, d, DCr As Double
+        Dim ys, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
+        a, Max_Temp, Ambient_Temp, UL_Index, b, dz, _
+        W, Zz, x, xx, h, hx, d, Thermal_Cond As Double
         Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Pw, erh, erp, Z0, _
-        xi, xc, xz, xr, xq, Hr, Thick, Rsig_diff As Double
+        xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
         Dim nr As Integer
         If (ComboBox5.Text = "Microstrip") Then
             Label19.Visible = True
@@ -615,160 +615,160 @@ Public Class Form1
         End If
 
         If (ComboBox4.Text = "VLP-2") Then
-            Rsig_diff = 0.4
+            Roughness = 0.4
         ElseIf (ComboBox4.Text = "HTE") Then
-            Rsig_diff = 2.5
+            Roughness = 2.5
         ElseIf (ComboBox4.Text = "RA") Then
-            Rsig_diff = 0.5
+            Roughness = 0.5
         ElseIf (ComboBox4.Text = "VLP") Then
-            Rsig_diff = 1.5
+            Roughness = 1.5
         ElseIf (ComboBox4.Text = "RTF") Then
-            Rsig_diff = 1.4
+            Roughness = 1.4
         ElseIf (ComboBox4.Text = "") Then
             ComboBox4.Text = "VLP-2"
-            Rsig_diff = 0.4
+            Roughness = 0.4
         End If
 
         If (ComboBox1.Text = "I-Tera MT-3.38") Then
             De = 3.38
             TDelta = 0.0028
-            DCr = 0.61
-            PD_Micro = 130.0
+            Thermal_Cond = 0.61
+            UL_Index = 130.0
             Er_Strip = 3.38 'strip es 3.38
             Er_Micro = 3.65 'MS es 3.65
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "Astra MT-300") Then
             De = 3.05
             TDelta = 0.0017
-            DCr = 0.45
-            PD_Micro = 130.0
+            Thermal_Cond = 0.45
+            UL_Index = 130.0
             Er_Strip = 3.05 'strip es 3.05
             Er_Micro = 3.17 'MS es 3.17
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.20") Then
             De = 3.2
             TDelta = 0.0025
-            DCr = 0.58
-            PD_Micro = 130.0
+            Thermal_Cond = 0.58
+            UL_Index = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            DCr = 0.62
-            PD_Micro = 130.0
+            Thermal_Cond = 0.62
+            UL_Index = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.89
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.68") Then
             De = 3.68
             TDelta = 0.0032
-            DCr = 0.64
-            PD_Micro = 130.0
+            Thermal_Cond = 0.64
+            UL_Index = 130.0
             Er_Strip = 3.68
             Er_Micro = 3.95
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.38") Then
             De = 3.38
             TDelta = 0.0032
-            DCr = 0.34
-            PD_Micro = 115.0
+            Thermal_Cond = 0.34
+            UL_Index = 115.0
             Er_Strip = 3.38
             Er_Micro = 3.75
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.45") Then
             De = 3.45
             TDelta = 0.0038
-            DCr = 0.36
-            PD_Micro = 115.0
+            Thermal_Cond = 0.36
+            UL_Index = 115.0
             Er_Strip = 3.45
             Er_Micro = 3.8
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.20") Then
             De = 3.2
             TDelta = 0.0028
-            DCr = 0.31
-            PD_Micro = 115.0
+            Thermal_Cond = 0.31
+            UL_Index = 115.0
             Er_Strip = 3.24
             Er_Micro = 3.47
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.20") Then
             De = 3.2
             TDelta = 0.0024
-            DCr = 0.54
-            PD_Micro = 130.0
+            Thermal_Cond = 0.54
+            UL_Index = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.45
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            DCr = 0.57
-            PD_Micro = 130.0
+            Thermal_Cond = 0.57
+            UL_Index = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.8
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.38") Then
             De = 3.38
             TDelta = 0.0025
-            DCr = 0.55
-            PD_Micro = 130.0
+            Thermal_Cond = 0.55
+            UL_Index = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.6
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-300HP") Then
             De = 3.0
             TDelta = 0.0017
-            DCr = 0.3
-            PD_Micro = 115.0
+            Thermal_Cond = 0.3
+            UL_Index = 115.0
             Er_Strip = 2.97
             Er_Micro = 3.18
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-280HP") Then
             De = 2.8
             TDelta = 0.0017
-            DCr = 0.28
-            PD_Micro = 115.0
+            Thermal_Cond = 0.28
+            UL_Index = 115.0
             Er_Strip = 2.96
             Er_Micro = 2.87
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "") Then
             ComboBox1.Text = "I-Tera MT-3.38"
             De = 3.38
             TDelta = 0.0028
-            DCr = 0.61
-            PD_Micro = 130.0
+            Thermal_Cond = 0.61
+            UL_Index = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.65
-            Z = Math.Sqrt(Er_Strip * Er_Micro)
-            Z_Micro = Er_Micro / Er_Strip
+            Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
+            Er_Ratio = Er_Micro / Er_Strip
         End If
 
         If (ComboBox2.Text = "1-Oz.") Then
@@ -799,16 +799,16 @@ Public Class Form1
         ' Must come before De is overwritten; see the same step in Button1_Click.
         ls = la * 11 / (Math.PI / 2) * Math.Log(10.0#)
 
-        Zeq0 = Z - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
+        Er_Equiv0 = Er_Equiv - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
-        Z = Zeq0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
+        Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
         TDelta = la / De
 
         TextBox1.Text = FormatNumber(De, 4)
         TextBox2.Text = FormatNumber(TDelta, 5)
-        TextBox3.Text = Rsig_diff
-        TextBox4.Text = DCr
+        TextBox3.Text = Roughness
+        TextBox4.Text = Thermal_Cond
 
         Pw = TextBox8.Text
 
@@ -827,30 +827,30 @@ Public Class Form1
             TextBox13.Visible = True
             TextBox14.Visible = True
             ComboBox3.Visible = True
-            h = Math.Sqrt(1 / Z_Micro) * Hr
+            h = Math.Sqrt(1 / Er_Ratio) * Hr
             d = 2 * h
             TextBox21.Visible = False
             Label26.Visible = False
             Label27.Visible = True
-            TextBox21.Text = FormatNumber(Z_Micro, 3)
+            TextBox21.Text = FormatNumber(Er_Ratio, 3)
             TextBox22.Visible = True
-            TextBox22.Text = FormatNumber(Z, 3)
+            TextBox22.Text = FormatNumber(Er_Equiv, 3)
 
             TextBox6.Text = FormatNumber(d, 3)
             ' Same width search as in Button1_Click: a tenth of the ohm error per pass, at most
             ' 5000 passes.
             For nr = 1 To 5000
                 If d / Hr < 1 Then
-                    erh = (Z + 1) / 2 + (Z - 1) / 2 * (((1 + 12 * h / d) ^ (-1 / 2)) + 0.02 * (Z - 1) * ((1 - d / h) ^ 2))
+                    erh = (Er_Equiv + 1) / 2 + (Er_Equiv - 1) / 2 * (((1 + 12 * h / d) ^ (-1 / 2)) + 0.02 * (Er_Equiv - 1) * ((1 - d / h) ^ 2))
                     erp = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * h / d + d / 4 / h))
                     xx = 2 * Math.PI * 8.854E-12 / (Math.Log(8 * Hr / d + d / 4 / Hr))
                 ElseIf (d / Hr > 1) Then
-                    erh = (Z + 1) / 2 + (Z - 1) / 2 * ((1 + 12 * h / d) ^ (-1 / 2))
+                    erh = (Er_Equiv + 1) / 2 + (Er_Equiv - 1) / 2 * ((1 + 12 * h / d) ^ (-1 / 2))
                     erp = ((8.854 * 10 ^ -12) * ((d / h) + 1.393 + 0.667 * Math.Log((d / h) + 1.444)))
                     xx = ((8.854 * 10 ^ -12) * ((d / Hr) + 1.393 + 0.667 * Math.Log((d / Hr) + 1.444)))
                 End If
 
-                erh = erh - (Z - 1) / 4.6 / (d / h) ^ (1 / 2) * (Thick / h)
+                erh = erh - (Er_Equiv - 1) / 4.6 / (d / h) ^ (1 / 2) * (Thick / h)
                 erh = erh * erp / xx
 
                 If d / Hr < 0.1594 Then
@@ -865,13 +865,13 @@ Public Class Form1
                     W = ((120 * Math.PI) / (dz / h + 1.393 + 0.667 * Math.Log((dz / h + 1.444))))
                 End If
 
-                xi = 1.0# + 2.751 * (1.0# - Math.Exp(-((Z / 15.916) ^ 8.0#)))
+                xi = 1.0# + 2.751 * (1.0# - Math.Exp(-((Er_Equiv / 15.916) ^ 8.0#)))
                 xc = 0.0363 * Math.Exp(-4.6 * d / Hr / 0.001 / 2.54) * (1.0# - Math.Exp(-((ys * Hr * 0.001 * 2.54 / 3.87) ^ 4.97)))
-                xz = 0.33622 * (1.0# - Math.Exp(-0.03442 * Z))
+                xz = 0.33622 * (1.0# - Math.Exp(-0.03442 * Er_Equiv))
                 xr = 0.27488 + (0.6315 + (0.525 / ((1.0# + (0.157 * ys * Hr * 0.00254)) ^ 20.0#))) * d / Hr - 0.065683 * Math.Exp(-8.7513 * d / Hr)
                 xq = (xr * xz) * ((0.1844 + (xc * xi)) * 10.0# * ys * Hr * 0.00254) ^ 1.5763
                 'Lets try the comp equations
-                erh = Z - ((Z - erh) / (1 + xq))
+                erh = Er_Equiv - ((Er_Equiv - erh) / (1 + xq))
                 TextBox7.Text = FormatNumber(erh, 4)
                 Z0 = W / (erh ^ 0.5)
                 'and now the error
@@ -939,12 +939,12 @@ Public Class Form1
             PictureBox3.Visible = False
 
             x = 299792458 / ys / 1000000000     '  c/(F*10^9)   In GHz
-            a = 27.3 * Z * (erh - 1) * TDelta / Math.Sqrt(erh) / (Z - 1) / x
+            a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
             TextBox10.Text = FormatNumber(a, 3)
             b = 0.072 * Math.Sqrt(ys) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
 
             Zz = 2.5 * (1 / ys) ^ 0.5
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Zz) ^ 2)
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
             p3 = (p3 - 1) * b
             TextBox20.Text = FormatNumber(p3, 3)
 
@@ -952,11 +952,11 @@ Public Class Form1
             Loss_Total = b + a + p3
             Es = Z0 / 2 / 4 / (Math.PI) / 0.0000001 / Hr / 0.001 / 0.0254 / 1000000000
             Es_avg = d + (dz - d) / (1 + ((ys / Es) ^ 2))
-            Temp_Rise = 0.2303 / DCr * Hr * ((b + p3) / dz + a / Es_avg / 2)
+            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((b + p3) / dz + a / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox15.Text = FormatNumber(Temp_Rise, 4)
             TextBox16.Text = FormatNumber((Max_Temp - Ambient_Temp) / Temp_Rise, 1)
-            TextBox18.Text = FormatNumber(PD_Micro, 2)
+            TextBox18.Text = FormatNumber(UL_Index, 2)
         ElseIf (ComboBox5.Text = "Stripline") Then
             PictureBox2.Visible = False
             PictureBox3.Visible = True
@@ -970,7 +970,7 @@ Public Class Form1
             s = 1 / (1 - (Thick / hx))
             b = 0.00202 / hx * De * Zs * (ys ^ 0.5) * (s + 2 * (d / hx) / ((1 - Thick / hx) ^ 2) + (1 / Math.PI) * (1 + Thick / hx) / ((1 - Thick / hx) ^ 2) * Math.Log((s + 1) / (s - 1)))
             Zz = 2.5 * (1 / ys) ^ 0.5
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Zz) ^ 2)
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
             b = b * 100 / 2.54
             p3 = (p3 - 1) * b
             TextBox20.Text = FormatNumber(p3, 3)
@@ -978,7 +978,7 @@ Public Class Form1
             TextBox11.Text = FormatNumber(b, 3)
             Loss_Total = b + x + p3
             TextBox12.Text = FormatNumber(Loss_Total, 3)
-            TextBox18.Text = FormatNumber(PD_Micro, 2)
+            TextBox18.Text = FormatNumber(UL_Index, 2)
         End If
     End Sub
 
