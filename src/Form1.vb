@@ -8,10 +8,10 @@ Public Class Form1
     ''' permittivity and heating results for the chosen line type.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim ys, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
+        Dim Freq, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
         a, Max_Temp, Ambient_Temp, UL_Index, b, dz, _
-        W, Zz, x, xx, h, hx, d, Thermal_Cond As Double
-        Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Pw, erh, erp, Z0, _
+        W, Zz, x, xx, h, Gap_B, d, Thermal_Cond As Double
+        Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Z_Target, erh, erp, Z0, _
         xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
         Dim nr As Integer
         ' Visibility is set here and again below. This first pass also forces an unrecognised line
@@ -51,8 +51,8 @@ Public Class Form1
             TextBox21.Visible = False
             TextBox22.Visible = False
             ' Copies the gap into the width box as the stripline starting value.
-            hx = TextBox19.Text
-            d = hx 'with stripline w=d
+            Gap_B = TextBox19.Text
+            d = Gap_B 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
         Else
             ComboBox5.Text = "Microstrip"
@@ -257,7 +257,7 @@ Public Class Form1
 
         ' Implicit text-to-Double conversions: empty or non-numeric text throws here. The
         ' temperatures are read even for stripline, where their boxes are hidden.
-        ys = TextBox9.Text
+        Freq = TextBox9.Text
         Max_Temp = TextBox13.Text
         Ambient_Temp = TextBox14.Text
 
@@ -270,14 +270,14 @@ Public Class Form1
         ls = la * 11 / (Math.PI / 2) * Math.Log(10.0#)
 
         ' Er_Equiv and De are pulled down by the same fixed amount, then pushed back up by ls/11/ln10 per
-        ' natural-log step of 1000/(2π)/ys. Both therefore fall slowly as ys rises.
-        ' Example with De = 3.38 and ys = 3: De0 ≈ 3.3536, De ≈ 3.3536 + 0.006025*ln(53.05) ≈
-        ' 3.3775, and TDelta ≈ 0.009464/3.3775 ≈ 0.002802. ys must be above zero for the
+        ' natural-log step of 1000/(2π)/Freq. Both therefore fall slowly as Freq rises.
+        ' Example with De = 3.38 and Freq = 3: De0 ≈ 3.3536, De ≈ 3.3536 + 0.006025*ln(53.05) ≈
+        ' 3.3775, and TDelta ≈ 0.009464/3.3775 ≈ 0.002802. Freq must be above zero for the
         ' logarithm; the TextBox9 prompt enforces that.
         Er_Equiv0 = Er_Equiv - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
-        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
-        Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
+        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
+        Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
         TDelta = la / De
 
         TextBox1.Text = FormatNumber(De, 4)
@@ -285,7 +285,7 @@ Public Class Form1
         TextBox3.Text = Roughness
         TextBox4.Text = Thermal_Cond
 
-        Pw = TextBox8.Text
+        Z_Target = TextBox8.Text
 
         If (ComboBox5.Text = "Microstrip") Then
             Label19.Visible = True
@@ -317,7 +317,7 @@ Public Class Form1
             TextBox6.Text = FormatNumber(d, 3)
             ' Fixed-point search for the width d. Each pass rebuilds erh and Z0 from d and moves d
             ' by a tenth of the impedance error, widening the line while Z0 is above the target
-            ' Pw. It stops when the error is below 0.0001 Ω. Otherwise it stops after 5000 passes
+            ' Z_Target. It stops when the error is below 0.0001 Ω. Otherwise it stops after 5000 passes
             ' and the last d is reported as is.
             For nr = 1 To 5000
                 If d / Hr < 1 Then
@@ -357,20 +357,20 @@ Public Class Form1
                     W = ((120 * Math.PI) / (dz / h + 1.393 + 0.667 * Math.Log((dz / h + 1.444))))
                 End If
 
-                ' Frequency dispersion: xq grows with ys and Hr, and erh is moved from its static
-                ' value toward Er_Equiv. At xq = 0, erh is left unchanged. ys*Hr*0.00254 is the frequency
+                ' Frequency dispersion: xq grows with Freq and Hr, and erh is moved from its static
+                ' value toward Er_Equiv. At xq = 0, erh is left unchanged. Freq*Hr*0.00254 is the frequency
                 ' in GHz times the height converted from mils to cm.
                 xi = 1.0# + 2.751 * (1.0# - Math.Exp(-((Er_Equiv / 15.916) ^ 8.0#)))
-                xc = 0.0363 * Math.Exp(-4.6 * d / Hr / 0.001 / 2.54) * (1.0# - Math.Exp(-((ys * Hr * 0.001 * 2.54 / 3.87) ^ 4.97)))
+                xc = 0.0363 * Math.Exp(-4.6 * d / Hr / 0.001 / 2.54) * (1.0# - Math.Exp(-((Freq * Hr * 0.001 * 2.54 / 3.87) ^ 4.97)))
                 xz = 0.33622 * (1.0# - Math.Exp(-0.03442 * Er_Equiv))
-                xr = 0.27488 + (0.6315 + (0.525 / ((1.0# + (0.157 * ys * Hr * 0.00254)) ^ 20.0#))) * d / Hr - 0.065683 * Math.Exp(-8.7513 * d / Hr)
-                xq = (xr * xz) * ((0.1844 + (xc * xi)) * 10.0# * ys * Hr * 0.00254) ^ 1.5763
+                xr = 0.27488 + (0.6315 + (0.525 / ((1.0# + (0.157 * Freq * Hr * 0.00254)) ^ 20.0#))) * d / Hr - 0.065683 * Math.Exp(-8.7513 * d / Hr)
+                xq = (xr * xz) * ((0.1844 + (xc * xi)) * 10.0# * Freq * Hr * 0.00254) ^ 1.5763
                 'Lets try the comp equations
                 erh = Er_Equiv - ((Er_Equiv - erh) / (1 + xq))
                 TextBox7.Text = FormatNumber(erh, 4)
                 Z0 = W / (erh ^ 0.5)
                 'and now the error
-                dx = Z0 - Pw
+                dx = Z0 - Z_Target
                 d = d + dx / 10
                 If (Math.Abs(dx) < 0.0001) Then
                     Exit For
@@ -396,20 +396,20 @@ Public Class Form1
             Label27.Visible = False
             TextBox21.Visible = False
             TextBox22.Visible = False
-            hx = TextBox19.Text
-            d = hx 'with stripline w=d
+            Gap_B = TextBox19.Text
+            d = Gap_B 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
 
-            ' Stripline width search. It starts from d equal to the gap hx and moves d by one
-            ' fiftieth of the impedance error, widening while Zs is above Pw. It uses the same
+            ' Stripline width search. It starts from d equal to Gap_B and moves d by one
+            ' fiftieth of the impedance error, widening while Zs is above Z_Target. It uses the same
             ' 0.0001 Ω stop and the same 5000-pass limit.
             For nr = 1 To 5000
-                If d / hx < 0.35 Then
+                If d / Gap_B < 0.35 Then
                     W = d / 2 * (1 + Thick / d / Math.PI * (1 + Math.Log(4 * Math.PI * d / Thick)) + 0.255 * (Thick / d) ^ 2)
-                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * hx / W / Math.PI)
-                ElseIf d / hx > 0.35 Then
-                    W = (2 / (1 - (Thick / hx))) * Math.Log(1 / (1 - Thick / hx) + 1) - ((1 / (1 - Thick / hx)) - 1) * Math.Log(1 / (1 - Thick / hx) ^ 2 - 1)
-                    Zs = 94.15 / De ^ 0.5 / (((d / hx) / (1 - Thick / hx)) + (W / Math.PI))
+                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * Gap_B / W / Math.PI)
+                ElseIf d / Gap_B > 0.35 Then
+                    W = (2 / (1 - (Thick / Gap_B))) * Math.Log(1 / (1 - Thick / Gap_B) + 1) - ((1 / (1 - Thick / Gap_B)) - 1) * Math.Log(1 / (1 - Thick / Gap_B) ^ 2 - 1)
+                    Zs = 94.15 / De ^ 0.5 / (((d / Gap_B) / (1 - Thick / Gap_B)) + (W / Math.PI))
                 End If
                 ' Once the width falls below the copper thickness, the target is cut to 10 Ω under
                 ' the current Zs and the foil is forced to half-ounce. The combo, target box and
@@ -417,14 +417,14 @@ Public Class Form1
                 ' target.
                 If (Thick / d > 1) Then
                     MsgBox("t/w must be <1.0, reducing target impedance and copper thickness")
-                    Pw = Zs - 10
+                    Z_Target = Zs - 10
                     ComboBox2.Text = "1/2-Oz."
                     Thick = 0.7
-                    TextBox8.Text = FormatNumber(Pw, 2)
+                    TextBox8.Text = FormatNumber(Z_Target, 2)
                     TextBox5.Text = FormatNumber(Thick, 1)
                 End If
                 'and now the error
-                dx = Zs - Pw
+                dx = Zs - Z_Target
                 'and now for the convergence
                 d = d + dx / 50
                 If (Math.Abs(dx) < 0.0001) Then
@@ -440,16 +440,16 @@ Public Class Form1
             PictureBox2.Visible = True
             PictureBox3.Visible = False
 
-            ' Free-space wavelength in metres at ys GHz: about 0.0999 at 3 GHz.
-            x = 299792458 / ys / 1000000000     '  c/(F*10^9)   In GHz
+            ' Free-space wavelength in metres at Freq GHz: about 0.0999 at 3 GHz.
+            x = 299792458 / Freq / 1000000000     '  c/(F*10^9)   In GHz
             a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
             TextBox10.Text = FormatNumber(a, 3)
             ' Conductor loss, using the thickness-widened width dz and the solved Z0.
-            b = 0.072 * Math.Sqrt(ys) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
+            b = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
 
-            Zz = 2.5 * (1 / ys) ^ 0.5
+            Zz = 2.5 * (1 / Freq) ^ 0.5
             ' Roughness factor, between 1 and 2, so the roughness loss p3 is a fraction of b, at
-            ' most b itself. Example with ys = 3 and VLP-2: Zz ≈ 1.443, factor ≈ 1.068, so p3 ≈
+            ' most b itself. Example with Freq = 3 and VLP-2: Zz ≈ 1.443, factor ≈ 1.068, so p3 ≈
             ' 0.068*b. A foil name not in the list leaves Roughness at 0, and p3 is then 0.
             p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
             p3 = (p3 - 1) * b
@@ -458,9 +458,9 @@ Public Class Form1
             TextBox11.Text = FormatNumber(b, 3)
             Loss_Total = b + a + p3
             Es = Z0 / 2 / 4 / (Math.PI) / 0.0000001 / Hr / 0.001 / 0.0254 / 1000000000
-            ' Es_avg lies between d and dz. It tends to dz when ys is well below Es and to d when
-            ' ys is well above it.
-            Es_avg = d + (dz - d) / (1 + ((ys / Es) ^ 2))
+            ' Es_avg lies between d and dz. It tends to dz when Freq is well below Es and to d when
+            ' Freq is well above it.
+            Es_avg = d + (dz - d) / (1 + ((Freq / Es) ^ 2))
             ' Thermal_Cond divides the heat terms, so every laminate entry needs a nonzero Thermal_Cond.
             Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((b + p3) / dz + a / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
@@ -477,12 +477,12 @@ Public Class Form1
 
             ' Stripline dielectric loss grows linearly with frequency and TDelta and with the
             ' square root of De.
-            x = 2.318 * ys * TDelta * (De ^ 0.5) * 100 / 2.54
+            x = 2.318 * Freq * TDelta * (De ^ 0.5) * 100 / 2.54
             TextBox10.Text = FormatNumber(x, 3)
             'loss in foil
-            s = 1 / (1 - (Thick / hx))
-            b = 0.00202 / hx * De * Zs * (ys ^ 0.5) * (s + 2 * (d / hx) / ((1 - Thick / hx) ^ 2) + (1 / Math.PI) * (1 + Thick / hx) / ((1 - Thick / hx) ^ 2) * Math.Log((s + 1) / (s - 1)))
-            Zz = 2.5 * (1 / ys) ^ 0.5
+            s = 1 / (1 - (Thick / Gap_B))
+            b = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
+            Zz = 2.5 * (1 / Freq) ^ 0.5
             ' The roughness factor here is taken before b is scaled. The multiplication two lines
             ' down then uses the scaled b, so p3 is in the same units as the b that is shown.
             p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
@@ -553,10 +553,10 @@ Public Class Form1
     ''' kept in step. The stripline thickness message can therefore appear during mouse movement.
     ''' </summary>
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
-        Dim ys, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
+        Dim Freq, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
         a, Max_Temp, Ambient_Temp, UL_Index, b, dz, _
-        W, Zz, x, xx, h, hx, d, Thermal_Cond As Double
-        Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Pw, erh, erp, Z0, _
+        W, Zz, x, xx, h, Gap_B, d, Thermal_Cond As Double
+        Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Z_Target, erh, erp, Z0, _
         xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
         Dim nr As Integer
         If (ComboBox5.Text = "Microstrip") Then
@@ -593,8 +593,8 @@ Public Class Form1
             Label27.Visible = False
             TextBox21.Visible = False
             TextBox22.Visible = False
-            hx = TextBox19.Text
-            d = hx 'with stripline w=d
+            Gap_B = TextBox19.Text
+            d = Gap_B 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
         Else
             ComboBox5.Text = "Microstrip"
@@ -790,7 +790,7 @@ Public Class Form1
             Hr = CDbl(ComboBox3.Text)
         End If
 
-        ys = TextBox9.Text
+        Freq = TextBox9.Text
         Max_Temp = TextBox13.Text
         Ambient_Temp = TextBox14.Text
 
@@ -801,8 +801,8 @@ Public Class Form1
 
         Er_Equiv0 = Er_Equiv - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
-        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
-        Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / ys)
+        De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
+        Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
         TDelta = la / De
 
         TextBox1.Text = FormatNumber(De, 4)
@@ -810,7 +810,7 @@ Public Class Form1
         TextBox3.Text = Roughness
         TextBox4.Text = Thermal_Cond
 
-        Pw = TextBox8.Text
+        Z_Target = TextBox8.Text
 
         If (ComboBox5.Text = "Microstrip") Then
             Label19.Visible = True
@@ -866,16 +866,16 @@ Public Class Form1
                 End If
 
                 xi = 1.0# + 2.751 * (1.0# - Math.Exp(-((Er_Equiv / 15.916) ^ 8.0#)))
-                xc = 0.0363 * Math.Exp(-4.6 * d / Hr / 0.001 / 2.54) * (1.0# - Math.Exp(-((ys * Hr * 0.001 * 2.54 / 3.87) ^ 4.97)))
+                xc = 0.0363 * Math.Exp(-4.6 * d / Hr / 0.001 / 2.54) * (1.0# - Math.Exp(-((Freq * Hr * 0.001 * 2.54 / 3.87) ^ 4.97)))
                 xz = 0.33622 * (1.0# - Math.Exp(-0.03442 * Er_Equiv))
-                xr = 0.27488 + (0.6315 + (0.525 / ((1.0# + (0.157 * ys * Hr * 0.00254)) ^ 20.0#))) * d / Hr - 0.065683 * Math.Exp(-8.7513 * d / Hr)
-                xq = (xr * xz) * ((0.1844 + (xc * xi)) * 10.0# * ys * Hr * 0.00254) ^ 1.5763
+                xr = 0.27488 + (0.6315 + (0.525 / ((1.0# + (0.157 * Freq * Hr * 0.00254)) ^ 20.0#))) * d / Hr - 0.065683 * Math.Exp(-8.7513 * d / Hr)
+                xq = (xr * xz) * ((0.1844 + (xc * xi)) * 10.0# * Freq * Hr * 0.00254) ^ 1.5763
                 'Lets try the comp equations
                 erh = Er_Equiv - ((Er_Equiv - erh) / (1 + xq))
                 TextBox7.Text = FormatNumber(erh, 4)
                 Z0 = W / (erh ^ 0.5)
                 'and now the error
-                dx = Z0 - Pw
+                dx = Z0 - Z_Target
                 d = d + dx / 10
                 If (Math.Abs(dx) < 0.0001) Then
                     Exit For
@@ -901,28 +901,28 @@ Public Class Form1
             Label27.Visible = False
             TextBox21.Visible = False
             TextBox22.Visible = False
-            hx = TextBox19.Text
-            d = hx 'with stripline w=d
+            Gap_B = TextBox19.Text
+            d = Gap_B 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
 
             For nr = 1 To 5000
-                If d / hx < 0.35 Then
+                If d / Gap_B < 0.35 Then
                     W = d / 2 * (1 + Thick / d / Math.PI * (1 + Math.Log(4 * Math.PI * d / Thick)) + 0.255 * (Thick / d) ^ 2)
-                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * hx / W / Math.PI)
-                ElseIf d / hx > 0.35 Then
-                    W = (2 / (1 - (Thick / hx))) * Math.Log(1 / (1 - Thick / hx) + 1) - ((1 / (1 - Thick / hx)) - 1) * Math.Log(1 / (1 - Thick / hx) ^ 2 - 1)
-                    Zs = 94.15 / De ^ 0.5 / (((d / hx) / (1 - Thick / hx)) + (W / Math.PI))
+                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * Gap_B / W / Math.PI)
+                ElseIf d / Gap_B > 0.35 Then
+                    W = (2 / (1 - (Thick / Gap_B))) * Math.Log(1 / (1 - Thick / Gap_B) + 1) - ((1 / (1 - Thick / Gap_B)) - 1) * Math.Log(1 / (1 - Thick / Gap_B) ^ 2 - 1)
+                    Zs = 94.15 / De ^ 0.5 / (((d / Gap_B) / (1 - Thick / Gap_B)) + (W / Math.PI))
                 End If
                 If (Thick / d > 1) Then
                     MsgBox("t/w must be <1.0, reducing target impedance and copper thickness")
-                    Pw = Zs - 10
+                    Z_Target = Zs - 10
                     ComboBox2.Text = "1/2-Oz."
                     Thick = 0.7
-                    TextBox8.Text = FormatNumber(Pw, 2)
+                    TextBox8.Text = FormatNumber(Z_Target, 2)
                     TextBox5.Text = FormatNumber(Thick, 1)
                 End If
                 'and now the error
-                dx = Zs - Pw
+                dx = Zs - Z_Target
                 'and now for the convergence
                 d = d + dx / 50
                 If (Math.Abs(dx) < 0.0001) Then
@@ -938,12 +938,12 @@ Public Class Form1
             PictureBox2.Visible = True
             PictureBox3.Visible = False
 
-            x = 299792458 / ys / 1000000000     '  c/(F*10^9)   In GHz
+            x = 299792458 / Freq / 1000000000     '  c/(F*10^9)   In GHz
             a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
             TextBox10.Text = FormatNumber(a, 3)
-            b = 0.072 * Math.Sqrt(ys) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
+            b = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
 
-            Zz = 2.5 * (1 / ys) ^ 0.5
+            Zz = 2.5 * (1 / Freq) ^ 0.5
             p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
             p3 = (p3 - 1) * b
             TextBox20.Text = FormatNumber(p3, 3)
@@ -951,7 +951,7 @@ Public Class Form1
             TextBox11.Text = FormatNumber(b, 3)
             Loss_Total = b + a + p3
             Es = Z0 / 2 / 4 / (Math.PI) / 0.0000001 / Hr / 0.001 / 0.0254 / 1000000000
-            Es_avg = d + (dz - d) / (1 + ((ys / Es) ^ 2))
+            Es_avg = d + (dz - d) / (1 + ((Freq / Es) ^ 2))
             Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((b + p3) / dz + a / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox15.Text = FormatNumber(Temp_Rise, 4)
@@ -964,12 +964,12 @@ Public Class Form1
             TextBox6.Text = FormatNumber(d, 3)
             TextBox7.Text = FormatNumber(De, 3)
 
-            x = 2.318 * ys * TDelta * (De ^ 0.5) * 100 / 2.54
+            x = 2.318 * Freq * TDelta * (De ^ 0.5) * 100 / 2.54
             TextBox10.Text = FormatNumber(x, 3)
             'loss in foil
-            s = 1 / (1 - (Thick / hx))
-            b = 0.00202 / hx * De * Zs * (ys ^ 0.5) * (s + 2 * (d / hx) / ((1 - Thick / hx) ^ 2) + (1 / Math.PI) * (1 + Thick / hx) / ((1 - Thick / hx) ^ 2) * Math.Log((s + 1) / (s - 1)))
-            Zz = 2.5 * (1 / ys) ^ 0.5
+            s = 1 / (1 - (Thick / Gap_B))
+            b = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
+            Zz = 2.5 * (1 / Freq) ^ 0.5
             p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
             b = b * 100 / 2.54
             p3 = (p3 - 1) * b
