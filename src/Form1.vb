@@ -8,9 +8,9 @@ Public Class Form1
     ''' permittivity and heating results for the chosen line type.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim Freq, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
-        a, Max_Temp, Ambient_Temp, UL_Index, b, dz, _
-        W, Zz, x, xx, h, Gap_B, d, Thermal_Cond As Double
+        Dim Freq, Loss_Total, Loss_Product, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, Rough_Loss, Er_Ratio, Er_Micro, Er_Strip, _
+        Diel_Loss, Max_Temp, Ambient_Temp, UL_Index, Cond_Loss, dz, _
+        W, Skin_Depth, x, xx, h, Gap_B, d, Thermal_Cond As Double
         Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Z_Target, erh, erp, Z0, _
         xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
         Dim nr As Integer
@@ -262,12 +262,12 @@ Public Class Form1
         Ambient_Temp = TextBox14.Text
 
         ' solve for all the PCB parameters required to find the The RF loss of a printed microstrip circuit.
-        la = TDelta * De
-        ' la holds the loss product TDelta*De and must be taken before De is overwritten below.
-        ' TDelta is then recovered as la/De, so the product stays fixed while De moves with
-        ' frequency. Example for the first laminate: la = 0.0028*3.38 = 0.009464, ls =
+        Loss_Product = TDelta * De
+        ' Loss_Product holds the loss product TDelta*De and must be taken before De is overwritten below.
+        ' TDelta is then recovered as Loss_Product/De, so the product stays fixed while De moves with
+        ' frequency. Example for the first laminate: Loss_Product = 0.0028*3.38 = 0.009464, ls =
         ' 0.009464*11/(π/2)*ln10 ≈ 0.1526.
-        ls = la * 11 / (Math.PI / 2) * Math.Log(10.0#)
+        ls = Loss_Product * 11 / (Math.PI / 2) * Math.Log(10.0#)
 
         ' Er_Equiv and De are pulled down by the same fixed amount, then pushed back up by ls/11/ln10 per
         ' natural-log step of 1000/(2π)/Freq. Both therefore fall slowly as Freq rises.
@@ -278,7 +278,7 @@ Public Class Form1
         De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
         Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
-        TDelta = la / De
+        TDelta = Loss_Product / De
 
         TextBox1.Text = FormatNumber(De, 4)
         TextBox2.Text = FormatNumber(TDelta, 5)
@@ -442,27 +442,27 @@ Public Class Form1
 
             ' Free-space wavelength in metres at Freq GHz: about 0.0999 at 3 GHz.
             x = 299792458 / Freq / 1000000000     '  c/(F*10^9)   In GHz
-            a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
-            TextBox10.Text = FormatNumber(a, 3)
+            Diel_Loss = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
+            TextBox10.Text = FormatNumber(Diel_Loss, 3)
             ' Conductor loss, using the thickness-widened width dz and the solved Z0.
-            b = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
+            Cond_Loss = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
 
-            Zz = 2.5 * (1 / Freq) ^ 0.5
-            ' Roughness factor, between 1 and 2, so the roughness loss p3 is a fraction of b, at
-            ' most b itself. Example with Freq = 3 and VLP-2: Zz ≈ 1.443, factor ≈ 1.068, so p3 ≈
-            ' 0.068*b. A foil name not in the list leaves Roughness at 0, and p3 is then 0.
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
-            p3 = (p3 - 1) * b
-            TextBox20.Text = FormatNumber(p3, 3)
+            Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
+            ' Roughness factor, between 1 and 2, so the roughness loss Rough_Loss is a fraction of Cond_Loss, at
+            ' most Cond_Loss itself. Example with Freq = 3 and VLP-2: Skin_Depth ≈ 1.443, factor ≈ 1.068, so Rough_Loss ≈
+            ' 0.068*Cond_Loss. A foil name not in the list leaves Roughness at 0, and Rough_Loss is then 0.
+            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
+            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
+            TextBox20.Text = FormatNumber(Rough_Loss, 3)
 
-            TextBox11.Text = FormatNumber(b, 3)
-            Loss_Total = b + a + p3
+            TextBox11.Text = FormatNumber(Cond_Loss, 3)
+            Loss_Total = Cond_Loss + Diel_Loss + Rough_Loss
             Es = Z0 / 2 / 4 / (Math.PI) / 0.0000001 / Hr / 0.001 / 0.0254 / 1000000000
             ' Es_avg lies between d and dz. It tends to dz when Freq is well below Es and to d when
             ' Freq is well above it.
             Es_avg = d + (dz - d) / (1 + ((Freq / Es) ^ 2))
             ' Thermal_Cond divides the heat terms, so every laminate entry needs a nonzero Thermal_Cond.
-            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((b + p3) / dz + a / Es_avg / 2)
+            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((Cond_Loss + Rough_Loss) / dz + Diel_Loss / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox15.Text = FormatNumber(Temp_Rise, 4)
             ' Allowed power is the temperature headroom divided by the rise per watt.
@@ -481,17 +481,17 @@ Public Class Form1
             TextBox10.Text = FormatNumber(x, 3)
             'loss in foil
             s = 1 / (1 - (Thick / Gap_B))
-            b = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
-            Zz = 2.5 * (1 / Freq) ^ 0.5
-            ' The roughness factor here is taken before b is scaled. The multiplication two lines
-            ' down then uses the scaled b, so p3 is in the same units as the b that is shown.
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
-            b = b * 100 / 2.54
-            p3 = (p3 - 1) * b
-            TextBox20.Text = FormatNumber(p3, 3)
+            Cond_Loss = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
+            Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
+            ' The roughness factor here is taken before Cond_Loss is scaled. The multiplication two lines
+            ' down then uses the scaled Cond_Loss, so Rough_Loss is in the same units as the Cond_Loss that is shown.
+            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
+            Cond_Loss = Cond_Loss * 100 / 2.54
+            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
+            TextBox20.Text = FormatNumber(Rough_Loss, 3)
 
-            TextBox11.Text = FormatNumber(b, 3)
-            Loss_Total = b + x + p3
+            TextBox11.Text = FormatNumber(Cond_Loss, 3)
+            Loss_Total = Cond_Loss + x + Rough_Loss
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox18.Text = FormatNumber(UL_Index, 2)
         End If
@@ -553,9 +553,9 @@ Public Class Form1
     ''' kept in step. The stripline thickness message can therefore appear during mouse movement.
     ''' </summary>
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
-        Dim Freq, Loss_Total, la, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Er_Ratio, Er_Micro, Er_Strip, _
-        a, Max_Temp, Ambient_Temp, UL_Index, b, dz, _
-        W, Zz, x, xx, h, Gap_B, d, Thermal_Cond As Double
+        Dim Freq, Loss_Total, Loss_Product, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, Rough_Loss, Er_Ratio, Er_Micro, Er_Strip, _
+        Diel_Loss, Max_Temp, Ambient_Temp, UL_Index, Cond_Loss, dz, _
+        W, Skin_Depth, x, xx, h, Gap_B, d, Thermal_Cond As Double
         Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Z_Target, erh, erp, Z0, _
         xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
         Dim nr As Integer
@@ -795,15 +795,15 @@ Public Class Form1
         Ambient_Temp = TextBox14.Text
 
         ' solve for all the PCB parameters required to find the The RF loss of a printed microstrip circuit.
-        la = TDelta * De
+        Loss_Product = TDelta * De
         ' Must come before De is overwritten; see the same step in Button1_Click.
-        ls = la * 11 / (Math.PI / 2) * Math.Log(10.0#)
+        ls = Loss_Product * 11 / (Math.PI / 2) * Math.Log(10.0#)
 
         Er_Equiv0 = Er_Equiv - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De0 = De - ls * Math.Log(500 / (2 * Math.PI)) / 11 / Math.Log(10.0#)
         De = De0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
         Er_Equiv = Er_Equiv0 + ls / 11 / Math.Log(10.0#) * Math.Log(1000 / (2 * Math.PI) / Freq)
-        TDelta = la / De
+        TDelta = Loss_Product / De
 
         TextBox1.Text = FormatNumber(De, 4)
         TextBox2.Text = FormatNumber(TDelta, 5)
@@ -939,20 +939,20 @@ Public Class Form1
             PictureBox3.Visible = False
 
             x = 299792458 / Freq / 1000000000     '  c/(F*10^9)   In GHz
-            a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
-            TextBox10.Text = FormatNumber(a, 3)
-            b = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
+            Diel_Loss = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
+            TextBox10.Text = FormatNumber(Diel_Loss, 3)
+            Cond_Loss = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
 
-            Zz = 2.5 * (1 / Freq) ^ 0.5
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
-            p3 = (p3 - 1) * b
-            TextBox20.Text = FormatNumber(p3, 3)
+            Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
+            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
+            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
+            TextBox20.Text = FormatNumber(Rough_Loss, 3)
 
-            TextBox11.Text = FormatNumber(b, 3)
-            Loss_Total = b + a + p3
+            TextBox11.Text = FormatNumber(Cond_Loss, 3)
+            Loss_Total = Cond_Loss + Diel_Loss + Rough_Loss
             Es = Z0 / 2 / 4 / (Math.PI) / 0.0000001 / Hr / 0.001 / 0.0254 / 1000000000
             Es_avg = d + (dz - d) / (1 + ((Freq / Es) ^ 2))
-            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((b + p3) / dz + a / Es_avg / 2)
+            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((Cond_Loss + Rough_Loss) / dz + Diel_Loss / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox15.Text = FormatNumber(Temp_Rise, 4)
             TextBox16.Text = FormatNumber((Max_Temp - Ambient_Temp) / Temp_Rise, 1)
@@ -968,15 +968,15 @@ Public Class Form1
             TextBox10.Text = FormatNumber(x, 3)
             'loss in foil
             s = 1 / (1 - (Thick / Gap_B))
-            b = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
-            Zz = 2.5 * (1 / Freq) ^ 0.5
-            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Zz) ^ 2)
-            b = b * 100 / 2.54
-            p3 = (p3 - 1) * b
-            TextBox20.Text = FormatNumber(p3, 3)
+            Cond_Loss = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
+            Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
+            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
+            Cond_Loss = Cond_Loss * 100 / 2.54
+            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
+            TextBox20.Text = FormatNumber(Rough_Loss, 3)
 
-            TextBox11.Text = FormatNumber(b, 3)
-            Loss_Total = b + x + p3
+            TextBox11.Text = FormatNumber(Cond_Loss, 3)
+            Loss_Total = Cond_Loss + x + Rough_Loss
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox18.Text = FormatNumber(UL_Index, 2)
         End If
