@@ -8,11 +8,11 @@ Public Class Form1
     ''' permittivity and heating results for the chosen line type.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim Freq, Loss_Total, Loss_Product, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, Rough_Loss, Er_Ratio, Er_Micro, Er_Strip, _
-        Diel_Loss, Max_Temp, Ambient_Temp, UL_Index, Cond_Loss, dz, _
-        W, Skin_Depth, x, xx, h, Gap_B, d, Thermal_Cond As Double
+        Dim Freq, Loss_Total, Loss_Product, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Z_Micro, Er_Micro, Er_Strip, _
+        a, Max_Temp, Ambient_Temp, PD_Micro, b, dz, _
+        W, Skin_Depth, x, xx, h, hx, d, DCr As Double
         Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Z_Target, erh, erp, Z0, _
-        xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
+        xi, xc, xz, xr, xq, Hr, Thick, Rsig_diff As Double
         Dim nr As Integer
         ' Visibility is set here and again below. This first pass also forces an unrecognised line
         ' type to Microstrip, because every later branch tests ComboBox5.Text again.
@@ -51,8 +51,8 @@ Public Class Form1
             TextBox21.Visible = False
             TextBox22.Visible = False
             ' Copies the gap into the width box as the stripline starting value.
-            Gap_B = TextBox19.Text
-            d = Gap_B 'with stripline w=d
+            hx = TextBox19.Text
+            d = hx 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
         Else
             ComboBox5.Text = "Microstrip"
@@ -73,164 +73,164 @@ Public Class Form1
         End If
 
         If (ComboBox4.Text = "VLP-2") Then
-            Roughness = 0.4
+            Rsig_diff = 0.4
         ElseIf (ComboBox4.Text = "HTE") Then
-            Roughness = 2.5
+            Rsig_diff = 2.5
         ElseIf (ComboBox4.Text = "RA") Then
-            Roughness = 0.5
+            Rsig_diff = 0.5
         ElseIf (ComboBox4.Text = "VLP") Then
-            Roughness = 1.5
+            Rsig_diff = 1.5
         ElseIf (ComboBox4.Text = "RTF") Then
-            Roughness = 1.4
+            Rsig_diff = 1.4
         ElseIf (ComboBox4.Text = "") Then
             ComboBox4.Text = "VLP-2"
-            Roughness = 0.4
+            Rsig_diff = 0.4
         End If
 
         ' Per-laminate table. De and TDelta are the base dielectric constant and dissipation
-        ' factor, Thermal_Cond feeds the heat estimate, and UL_Index is shown as the thermal rating.
-        ' Er_Strip and Er_Micro give the anisotropic Er_Equiv and the ratio Er_Ratio used to
+        ' factor, DCr feeds the heat estimate, and PD_Micro is shown as the thermal rating.
+        ' Er_Strip and Er_Micro give the anisotropic Er_Equiv and the ratio Z_Micro used to
         ' scale the height.
         If (ComboBox1.Text = "I-Tera MT-3.38") Then
             De = 3.38
             TDelta = 0.0028
-            Thermal_Cond = 0.61
-            UL_Index = 130.0
+            DCr = 0.61
+            PD_Micro = 130.0
             Er_Strip = 3.38 'strip es 3.38
             Er_Micro = 3.65 'MS es 3.65
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "Astra MT-300") Then
             De = 3.05
             TDelta = 0.0017
-            Thermal_Cond = 0.45
-            UL_Index = 130.0
+            DCr = 0.45
+            PD_Micro = 130.0
             Er_Strip = 3.05 'strip es 3.05
             Er_Micro = 3.17 'MS es 3.17
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.20") Then
             De = 3.2
             TDelta = 0.0025
-            Thermal_Cond = 0.58
-            UL_Index = 130.0
+            DCr = 0.58
+            PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.47
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            Thermal_Cond = 0.62
-            UL_Index = 130.0
+            DCr = 0.62
+            PD_Micro = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.89
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.68") Then
             De = 3.68
             TDelta = 0.0032
-            Thermal_Cond = 0.64
-            UL_Index = 130.0
+            DCr = 0.64
+            PD_Micro = 130.0
             Er_Strip = 3.68
             Er_Micro = 3.95
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.38") Then
             De = 3.38
             TDelta = 0.0032
-            Thermal_Cond = 0.34
-            UL_Index = 115.0
+            DCr = 0.34
+            PD_Micro = 115.0
             Er_Strip = 3.38
             Er_Micro = 3.75
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.45") Then
             De = 3.45
             TDelta = 0.0038
-            Thermal_Cond = 0.36
-            UL_Index = 115.0
+            DCr = 0.36
+            PD_Micro = 115.0
             Er_Strip = 3.45
             Er_Micro = 3.8
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.20") Then
             De = 3.2
             TDelta = 0.0028
-            Thermal_Cond = 0.31
-            UL_Index = 115.0
+            DCr = 0.31
+            PD_Micro = 115.0
             Er_Strip = 3.24
             Er_Micro = 3.47
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.20") Then
             De = 3.2
             TDelta = 0.0024
-            Thermal_Cond = 0.54
-            UL_Index = 130.0
+            DCr = 0.54
+            PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.45
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            Thermal_Cond = 0.57
-            UL_Index = 130.0
+            DCr = 0.57
+            PD_Micro = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.8
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.38") Then
             De = 3.38
             TDelta = 0.0025
-            Thermal_Cond = 0.55
-            UL_Index = 130.0
+            DCr = 0.55
+            PD_Micro = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.6
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-300HP") Then
             De = 3.0
             TDelta = 0.0017
-            Thermal_Cond = 0.3
-            UL_Index = 115.0
+            DCr = 0.3
+            PD_Micro = 115.0
             Er_Strip = 2.97
             Er_Micro = 3.18
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-280HP") Then
             De = 2.8
             TDelta = 0.0017
-            Thermal_Cond = 0.28
-            UL_Index = 115.0
+            DCr = 0.28
+            PD_Micro = 115.0
             Er_Strip = 2.96
             Er_Micro = 2.87
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "") Then
             ComboBox1.Text = "I-Tera MT-3.38"
             De = 3.38
             TDelta = 0.0028
-            Thermal_Cond = 0.61
-            UL_Index = 130.0
+            DCr = 0.61
+            PD_Micro = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.65
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
         End If
 
         ' Copper thickness in mils, as labelled on TextBox5.
@@ -282,8 +282,8 @@ Public Class Form1
 
         TextBox1.Text = FormatNumber(De, 4)
         TextBox2.Text = FormatNumber(TDelta, 5)
-        TextBox3.Text = Roughness
-        TextBox4.Text = Thermal_Cond
+        TextBox3.Text = Rsig_diff
+        TextBox4.Text = DCr
 
         Z_Target = TextBox8.Text
 
@@ -303,14 +303,14 @@ Public Class Form1
             TextBox14.Visible = True
             ComboBox3.Visible = True
             ' h is Hr scaled by the square root of the in-plane to out-of-plane permittivity
-            ' ratio. The starting width is 2h. Example: Er_Ratio = 3.65/3.38 ≈ 1.080 with Hr = 20
+            ' ratio. The starting width is 2h. Example: Z_Micro = 3.65/3.38 ≈ 1.080 with Hr = 20
             ' gives h ≈ 19.25 and d ≈ 38.5.
-            h = Math.Sqrt(1 / Er_Ratio) * Hr
+            h = Math.Sqrt(1 / Z_Micro) * Hr
             d = 2 * h
             TextBox21.Visible = False
             Label26.Visible = False
             Label27.Visible = True
-            TextBox21.Text = FormatNumber(Er_Ratio, 3)
+            TextBox21.Text = FormatNumber(Z_Micro, 3)
             TextBox22.Visible = True
             TextBox22.Text = FormatNumber(Er_Equiv, 3)
 
@@ -335,7 +335,7 @@ Public Class Form1
 
                 ' Thicker copper lowers erh, in proportion to Thick/h.
                 erh = erh - (Er_Equiv - 1) / 4.6 / (d / h) ^ (1 / 2) * (Thick / h)
-                ' Scales erh by the ratio of the width term at h to the one at Hr. When Er_Ratio is
+                ' Scales erh by the ratio of the width term at h to the one at Hr. When Z_Micro is
                 ' 1, h equals Hr and the ratio is 1.
                 erh = erh * erp / xx
 
@@ -396,20 +396,20 @@ Public Class Form1
             Label27.Visible = False
             TextBox21.Visible = False
             TextBox22.Visible = False
-            Gap_B = TextBox19.Text
-            d = Gap_B 'with stripline w=d
+            hx = TextBox19.Text
+            d = hx 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
 
-            ' Stripline width search. It starts from d equal to Gap_B and moves d by one
+            ' Stripline width search. It starts from d equal to the gap hx and moves d by one
             ' fiftieth of the impedance error, widening while Zs is above Z_Target. It uses the same
             ' 0.0001 Ω stop and the same 5000-pass limit.
             For nr = 1 To 5000
-                If d / Gap_B < 0.35 Then
+                If d / hx < 0.35 Then
                     W = d / 2 * (1 + Thick / d / Math.PI * (1 + Math.Log(4 * Math.PI * d / Thick)) + 0.255 * (Thick / d) ^ 2)
-                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * Gap_B / W / Math.PI)
-                ElseIf d / Gap_B > 0.35 Then
-                    W = (2 / (1 - (Thick / Gap_B))) * Math.Log(1 / (1 - Thick / Gap_B) + 1) - ((1 / (1 - Thick / Gap_B)) - 1) * Math.Log(1 / (1 - Thick / Gap_B) ^ 2 - 1)
-                    Zs = 94.15 / De ^ 0.5 / (((d / Gap_B) / (1 - Thick / Gap_B)) + (W / Math.PI))
+                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * hx / W / Math.PI)
+                ElseIf d / hx > 0.35 Then
+                    W = (2 / (1 - (Thick / hx))) * Math.Log(1 / (1 - Thick / hx) + 1) - ((1 / (1 - Thick / hx)) - 1) * Math.Log(1 / (1 - Thick / hx) ^ 2 - 1)
+                    Zs = 94.15 / De ^ 0.5 / (((d / hx) / (1 - Thick / hx)) + (W / Math.PI))
                 End If
                 ' Once the width falls below the copper thickness, the target is cut to 10 Ω under
                 ' the current Zs and the foil is forced to half-ounce. The combo, target box and
@@ -442,32 +442,32 @@ Public Class Form1
 
             ' Free-space wavelength in metres at Freq GHz: about 0.0999 at 3 GHz.
             x = 299792458 / Freq / 1000000000     '  c/(F*10^9)   In GHz
-            Diel_Loss = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
-            TextBox10.Text = FormatNumber(Diel_Loss, 3)
+            a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
+            TextBox10.Text = FormatNumber(a, 3)
             ' Conductor loss, using the thickness-widened width dz and the solved Z0.
-            Cond_Loss = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
+            b = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
 
             Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
-            ' Roughness factor, between 1 and 2, so the roughness loss Rough_Loss is a fraction of Cond_Loss, at
-            ' most Cond_Loss itself. Example with Freq = 3 and VLP-2: Skin_Depth ≈ 1.443, factor ≈ 1.068, so Rough_Loss ≈
-            ' 0.068*Cond_Loss. A foil name not in the list leaves Roughness at 0, and Rough_Loss is then 0.
-            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
-            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
-            TextBox20.Text = FormatNumber(Rough_Loss, 3)
+            ' Roughness factor, between 1 and 2, so the roughness loss p3 is a fraction of b, at
+            ' most b itself. Example with Freq = 3 and VLP-2: Skin_Depth ≈ 1.443, factor ≈ 1.068, so p3 ≈
+            ' 0.068*b. A foil name not in the list leaves Rsig_diff at 0, and p3 is then 0.
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Skin_Depth) ^ 2)
+            p3 = (p3 - 1) * b
+            TextBox20.Text = FormatNumber(p3, 3)
 
-            TextBox11.Text = FormatNumber(Cond_Loss, 3)
-            Loss_Total = Cond_Loss + Diel_Loss + Rough_Loss
+            TextBox11.Text = FormatNumber(b, 3)
+            Loss_Total = b + a + p3
             Es = Z0 / 2 / 4 / (Math.PI) / 0.0000001 / Hr / 0.001 / 0.0254 / 1000000000
             ' Es_avg lies between d and dz. It tends to dz when Freq is well below Es and to d when
             ' Freq is well above it.
             Es_avg = d + (dz - d) / (1 + ((Freq / Es) ^ 2))
-            ' Thermal_Cond divides the heat terms, so every laminate entry needs a nonzero Thermal_Cond.
-            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((Cond_Loss + Rough_Loss) / dz + Diel_Loss / Es_avg / 2)
+            ' DCr divides the heat terms, so every laminate entry needs a nonzero DCr.
+            Temp_Rise = 0.2303 / DCr * Hr * ((b + p3) / dz + a / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox15.Text = FormatNumber(Temp_Rise, 4)
             ' Allowed power is the temperature headroom divided by the rise per watt.
             TextBox16.Text = FormatNumber((Max_Temp - Ambient_Temp) / Temp_Rise, 1)
-            TextBox18.Text = FormatNumber(UL_Index, 2)
+            TextBox18.Text = FormatNumber(PD_Micro, 2)
         ElseIf (ComboBox5.Text = "Stripline") Then
             PictureBox2.Visible = False
             PictureBox3.Visible = True
@@ -480,20 +480,20 @@ Public Class Form1
             x = 2.318 * Freq * TDelta * (De ^ 0.5) * 100 / 2.54
             TextBox10.Text = FormatNumber(x, 3)
             'loss in foil
-            s = 1 / (1 - (Thick / Gap_B))
-            Cond_Loss = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
+            s = 1 / (1 - (Thick / hx))
+            b = 0.00202 / hx * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / hx) / ((1 - Thick / hx) ^ 2) + (1 / Math.PI) * (1 + Thick / hx) / ((1 - Thick / hx) ^ 2) * Math.Log((s + 1) / (s - 1)))
             Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
-            ' The roughness factor here is taken before Cond_Loss is scaled. The multiplication two lines
-            ' down then uses the scaled Cond_Loss, so Rough_Loss is in the same units as the Cond_Loss that is shown.
-            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
-            Cond_Loss = Cond_Loss * 100 / 2.54
-            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
-            TextBox20.Text = FormatNumber(Rough_Loss, 3)
+            ' The roughness factor here is taken before b is scaled. The multiplication two lines
+            ' down then uses the scaled b, so p3 is in the same units as the b that is shown.
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Skin_Depth) ^ 2)
+            b = b * 100 / 2.54
+            p3 = (p3 - 1) * b
+            TextBox20.Text = FormatNumber(p3, 3)
 
-            TextBox11.Text = FormatNumber(Cond_Loss, 3)
-            Loss_Total = Cond_Loss + x + Rough_Loss
+            TextBox11.Text = FormatNumber(b, 3)
+            Loss_Total = b + x + p3
             TextBox12.Text = FormatNumber(Loss_Total, 3)
-            TextBox18.Text = FormatNumber(UL_Index, 2)
+            TextBox18.Text = FormatNumber(PD_Micro, 2)
         End If
     End Sub
 
@@ -553,11 +553,11 @@ Public Class Form1
     ''' kept in step. The stripline thickness message can therefore appear during mouse movement.
     ''' </summary>
     Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MyBase.MouseMove
-        Dim Freq, Loss_Total, Loss_Product, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, Rough_Loss, Er_Ratio, Er_Micro, Er_Strip, _
-        Diel_Loss, Max_Temp, Ambient_Temp, UL_Index, Cond_Loss, dz, _
-        W, Skin_Depth, x, xx, h, Gap_B, d, Thermal_Cond As Double
+        Dim Freq, Loss_Total, Loss_Product, ls, De, TDelta, Er_Equiv, Er_Equiv0, De0, p3, Z_Micro, Er_Micro, Er_Strip, _
+        a, Max_Temp, Ambient_Temp, PD_Micro, b, dz, _
+        W, Skin_Depth, x, xx, h, hx, d, DCr As Double
         Dim s, dx, Zs, Es, Es_avg, Temp_Rise, Z_Target, erh, erp, Z0, _
-        xi, xc, xz, xr, xq, Hr, Thick, Roughness As Double
+        xi, xc, xz, xr, xq, Hr, Thick, Rsig_diff As Double
         Dim nr As Integer
         If (ComboBox5.Text = "Microstrip") Then
             Label19.Visible = True
@@ -593,8 +593,8 @@ Public Class Form1
             Label27.Visible = False
             TextBox21.Visible = False
             TextBox22.Visible = False
-            Gap_B = TextBox19.Text
-            d = Gap_B 'with stripline w=d
+            hx = TextBox19.Text
+            d = hx 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
         Else
             ComboBox5.Text = "Microstrip"
@@ -615,160 +615,160 @@ Public Class Form1
         End If
 
         If (ComboBox4.Text = "VLP-2") Then
-            Roughness = 0.4
+            Rsig_diff = 0.4
         ElseIf (ComboBox4.Text = "HTE") Then
-            Roughness = 2.5
+            Rsig_diff = 2.5
         ElseIf (ComboBox4.Text = "RA") Then
-            Roughness = 0.5
+            Rsig_diff = 0.5
         ElseIf (ComboBox4.Text = "VLP") Then
-            Roughness = 1.5
+            Rsig_diff = 1.5
         ElseIf (ComboBox4.Text = "RTF") Then
-            Roughness = 1.4
+            Rsig_diff = 1.4
         ElseIf (ComboBox4.Text = "") Then
             ComboBox4.Text = "VLP-2"
-            Roughness = 0.4
+            Rsig_diff = 0.4
         End If
 
         If (ComboBox1.Text = "I-Tera MT-3.38") Then
             De = 3.38
             TDelta = 0.0028
-            Thermal_Cond = 0.61
-            UL_Index = 130.0
+            DCr = 0.61
+            PD_Micro = 130.0
             Er_Strip = 3.38 'strip es 3.38
             Er_Micro = 3.65 'MS es 3.65
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "Astra MT-300") Then
             De = 3.05
             TDelta = 0.0017
-            Thermal_Cond = 0.45
-            UL_Index = 130.0
+            DCr = 0.45
+            PD_Micro = 130.0
             Er_Strip = 3.05 'strip es 3.05
             Er_Micro = 3.17 'MS es 3.17
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.20") Then
             De = 3.2
             TDelta = 0.0025
-            Thermal_Cond = 0.58
-            UL_Index = 130.0
+            DCr = 0.58
+            PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.47
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            Thermal_Cond = 0.62
-            UL_Index = 130.0
+            DCr = 0.62
+            PD_Micro = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.89
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "I-Tera MT-3.68") Then
             De = 3.68
             TDelta = 0.0032
-            Thermal_Cond = 0.64
-            UL_Index = 130.0
+            DCr = 0.64
+            PD_Micro = 130.0
             Er_Strip = 3.68
             Er_Micro = 3.95
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.38") Then
             De = 3.38
             TDelta = 0.0032
-            Thermal_Cond = 0.34
-            UL_Index = 115.0
+            DCr = 0.34
+            PD_Micro = 115.0
             Er_Strip = 3.38
             Er_Micro = 3.75
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.45") Then
             De = 3.45
             TDelta = 0.0038
-            Thermal_Cond = 0.36
-            UL_Index = 115.0
+            DCr = 0.36
+            PD_Micro = 115.0
             Er_Strip = 3.45
             Er_Micro = 3.8
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-3.20") Then
             De = 3.2
             TDelta = 0.0028
-            Thermal_Cond = 0.31
-            UL_Index = 115.0
+            DCr = 0.31
+            PD_Micro = 115.0
             Er_Strip = 3.24
             Er_Micro = 3.47
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.20") Then
             De = 3.2
             TDelta = 0.0024
-            Thermal_Cond = 0.54
-            UL_Index = 130.0
+            DCr = 0.54
+            PD_Micro = 130.0
             Er_Strip = 3.2
             Er_Micro = 3.45
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.50") Then
             De = 3.5
             TDelta = 0.0029
-            Thermal_Cond = 0.57
-            UL_Index = 130.0
+            DCr = 0.57
+            PD_Micro = 130.0
             Er_Strip = 3.5
             Er_Micro = 3.8
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "TerraGreen-3.38") Then
             De = 3.38
             TDelta = 0.0025
-            Thermal_Cond = 0.55
-            UL_Index = 130.0
+            DCr = 0.55
+            PD_Micro = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.6
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-300HP") Then
             De = 3.0
             TDelta = 0.0017
-            Thermal_Cond = 0.3
-            UL_Index = 115.0
+            DCr = 0.3
+            PD_Micro = 115.0
             Er_Strip = 2.97
             Er_Micro = 3.18
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "IS680-280HP") Then
             De = 2.8
             TDelta = 0.0017
-            Thermal_Cond = 0.28
-            UL_Index = 115.0
+            DCr = 0.28
+            PD_Micro = 115.0
             Er_Strip = 2.96
             Er_Micro = 2.87
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
 
         ElseIf (ComboBox1.Text = "") Then
             ComboBox1.Text = "I-Tera MT-3.38"
             De = 3.38
             TDelta = 0.0028
-            Thermal_Cond = 0.61
-            UL_Index = 130.0
+            DCr = 0.61
+            PD_Micro = 130.0
             Er_Strip = 3.38
             Er_Micro = 3.65
             Er_Equiv = Math.Sqrt(Er_Strip * Er_Micro)
-            Er_Ratio = Er_Micro / Er_Strip
+            Z_Micro = Er_Micro / Er_Strip
         End If
 
         If (ComboBox2.Text = "1-Oz.") Then
@@ -807,8 +807,8 @@ Public Class Form1
 
         TextBox1.Text = FormatNumber(De, 4)
         TextBox2.Text = FormatNumber(TDelta, 5)
-        TextBox3.Text = Roughness
-        TextBox4.Text = Thermal_Cond
+        TextBox3.Text = Rsig_diff
+        TextBox4.Text = DCr
 
         Z_Target = TextBox8.Text
 
@@ -827,12 +827,12 @@ Public Class Form1
             TextBox13.Visible = True
             TextBox14.Visible = True
             ComboBox3.Visible = True
-            h = Math.Sqrt(1 / Er_Ratio) * Hr
+            h = Math.Sqrt(1 / Z_Micro) * Hr
             d = 2 * h
             TextBox21.Visible = False
             Label26.Visible = False
             Label27.Visible = True
-            TextBox21.Text = FormatNumber(Er_Ratio, 3)
+            TextBox21.Text = FormatNumber(Z_Micro, 3)
             TextBox22.Visible = True
             TextBox22.Text = FormatNumber(Er_Equiv, 3)
 
@@ -901,17 +901,17 @@ Public Class Form1
             Label27.Visible = False
             TextBox21.Visible = False
             TextBox22.Visible = False
-            Gap_B = TextBox19.Text
-            d = Gap_B 'with stripline w=d
+            hx = TextBox19.Text
+            d = hx 'with stripline w=d
             TextBox6.Text = FormatNumber(d, 3)
 
             For nr = 1 To 5000
-                If d / Gap_B < 0.35 Then
+                If d / hx < 0.35 Then
                     W = d / 2 * (1 + Thick / d / Math.PI * (1 + Math.Log(4 * Math.PI * d / Thick)) + 0.255 * (Thick / d) ^ 2)
-                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * Gap_B / W / Math.PI)
-                ElseIf d / Gap_B > 0.35 Then
-                    W = (2 / (1 - (Thick / Gap_B))) * Math.Log(1 / (1 - Thick / Gap_B) + 1) - ((1 / (1 - Thick / Gap_B)) - 1) * Math.Log(1 / (1 - Thick / Gap_B) ^ 2 - 1)
-                    Zs = 94.15 / De ^ 0.5 / (((d / Gap_B) / (1 - Thick / Gap_B)) + (W / Math.PI))
+                    Zs = 60 / Math.Sqrt(De) * Math.Log(4 * hx / W / Math.PI)
+                ElseIf d / hx > 0.35 Then
+                    W = (2 / (1 - (Thick / hx))) * Math.Log(1 / (1 - Thick / hx) + 1) - ((1 / (1 - Thick / hx)) - 1) * Math.Log(1 / (1 - Thick / hx) ^ 2 - 1)
+                    Zs = 94.15 / De ^ 0.5 / (((d / hx) / (1 - Thick / hx)) + (W / Math.PI))
                 End If
                 If (Thick / d > 1) Then
                     MsgBox("t/w must be <1.0, reducing target impedance and copper thickness")
@@ -939,24 +939,24 @@ Public Class Form1
             PictureBox3.Visible = False
 
             x = 299792458 / Freq / 1000000000     '  c/(F*10^9)   In GHz
-            Diel_Loss = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
-            TextBox10.Text = FormatNumber(Diel_Loss, 3)
-            Cond_Loss = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
+            a = 27.3 * Er_Equiv * (erh - 1) * TDelta / Math.Sqrt(erh) / (Er_Equiv - 1) / x
+            TextBox10.Text = FormatNumber(a, 3)
+            b = 0.072 * Math.Sqrt(Freq) / (dz * 0.001 * Z0) * 100 / 2.54 / Math.Sqrt(erh)
 
             Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
-            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
-            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
-            TextBox20.Text = FormatNumber(Rough_Loss, 3)
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Skin_Depth) ^ 2)
+            p3 = (p3 - 1) * b
+            TextBox20.Text = FormatNumber(p3, 3)
 
-            TextBox11.Text = FormatNumber(Cond_Loss, 3)
-            Loss_Total = Cond_Loss + Diel_Loss + Rough_Loss
+            TextBox11.Text = FormatNumber(b, 3)
+            Loss_Total = b + a + p3
             Es = Z0 / 2 / 4 / (Math.PI) / 0.0000001 / Hr / 0.001 / 0.0254 / 1000000000
             Es_avg = d + (dz - d) / (1 + ((Freq / Es) ^ 2))
-            Temp_Rise = 0.2303 / Thermal_Cond * Hr * ((Cond_Loss + Rough_Loss) / dz + Diel_Loss / Es_avg / 2)
+            Temp_Rise = 0.2303 / DCr * Hr * ((b + p3) / dz + a / Es_avg / 2)
             TextBox12.Text = FormatNumber(Loss_Total, 3)
             TextBox15.Text = FormatNumber(Temp_Rise, 4)
             TextBox16.Text = FormatNumber((Max_Temp - Ambient_Temp) / Temp_Rise, 1)
-            TextBox18.Text = FormatNumber(UL_Index, 2)
+            TextBox18.Text = FormatNumber(PD_Micro, 2)
         ElseIf (ComboBox5.Text = "Stripline") Then
             PictureBox2.Visible = False
             PictureBox3.Visible = True
@@ -967,18 +967,18 @@ Public Class Form1
             x = 2.318 * Freq * TDelta * (De ^ 0.5) * 100 / 2.54
             TextBox10.Text = FormatNumber(x, 3)
             'loss in foil
-            s = 1 / (1 - (Thick / Gap_B))
-            Cond_Loss = 0.00202 / Gap_B * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / Gap_B) / ((1 - Thick / Gap_B) ^ 2) + (1 / Math.PI) * (1 + Thick / Gap_B) / ((1 - Thick / Gap_B) ^ 2) * Math.Log((s + 1) / (s - 1)))
+            s = 1 / (1 - (Thick / hx))
+            b = 0.00202 / hx * De * Zs * (Freq ^ 0.5) * (s + 2 * (d / hx) / ((1 - Thick / hx) ^ 2) + (1 / Math.PI) * (1 + Thick / hx) / ((1 - Thick / hx) ^ 2) * Math.Log((s + 1) / (s - 1)))
             Skin_Depth = 2.5 * (1 / Freq) ^ 0.5
-            Rough_Loss = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Roughness / Skin_Depth) ^ 2)
-            Cond_Loss = Cond_Loss * 100 / 2.54
-            Rough_Loss = (Rough_Loss - 1) * Cond_Loss
-            TextBox20.Text = FormatNumber(Rough_Loss, 3)
+            p3 = 1 + (2 / (Math.PI)) * Math.Atan(1.4 * (Rsig_diff / Skin_Depth) ^ 2)
+            b = b * 100 / 2.54
+            p3 = (p3 - 1) * b
+            TextBox20.Text = FormatNumber(p3, 3)
 
-            TextBox11.Text = FormatNumber(Cond_Loss, 3)
-            Loss_Total = Cond_Loss + x + Rough_Loss
+            TextBox11.Text = FormatNumber(b, 3)
+            Loss_Total = b + x + p3
             TextBox12.Text = FormatNumber(Loss_Total, 3)
-            TextBox18.Text = FormatNumber(UL_Index, 2)
+            TextBox18.Text = FormatNumber(PD_Micro, 2)
         End If
     End Sub
 
